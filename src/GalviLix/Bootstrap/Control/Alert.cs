@@ -1,0 +1,20 @@
+namespace GalviLix.Bootstrap.Control
+{
+    using Bootstrap.Attributes.Positions;
+    using Bootstrap.Helpers;
+    using Bootstrap.Renderers;
+    using Bootstrap.Themes;
+    using System.ComponentModel;
+    using System.ComponentModel.Design;
+    using System.Runtime.CompilerServices;
+    using System.Windows.Forms;
+    using System.Windows.Forms.Design;
+
+    /// <summary>
+    /// Provides a control to indicate important messages to the user.
+    /// </summary>
+    [DefaultEvent("IsDismissedChanged")]
+    public class Alert : Control
+    {
+    }
+}
