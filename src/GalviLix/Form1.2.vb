@@ -33,7 +33,15 @@ Partial Public Class Form1
         Return Nothing
     End Function
 
-    Private Sub Panel1_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    ''' <summary>
+    ''' Reads an image through the file system, which takes the paths built above on every platform;
+    ''' Image.FromFile hands them to GDI+ unchanged.
+    ''' </summary>
+    Private Shared Function ImageFromFile(path As String) As Image
+        Return Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(path)))
+    End Function
+
+    Private Sub Panel1_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseDown
         ' Releasing capture and sending WM_NCLBUTTONDOWN with HTCAPTION (2) lets the user drag the
         ' form by this panel.
         ReleaseCapture()
@@ -131,8 +139,8 @@ Partial Public Class Form1
                 ' ImageLists.
                 Dim flagPath As String = LocalPathIn(Application.StartupPath + "\flags", svar.flag + ".png")
                 If flagPath IsNot Nothing AndAlso IO.File.Exists(flagPath) Then
-                    ServersSelect.ImageList1.Images.Add(Image.FromFile(flagPath))
-                    ServersSelect.ImageList2.Images.Add(Image.FromFile(flagPath))
+                    ServersSelect.ImageList1.Images.Add(ImageFromFile(flagPath))
+                    ServersSelect.ImageList2.Images.Add(ImageFromFile(flagPath))
                 Else
                     Try
                         ' An unusable flag name is sent to the Catch so it still gets the fallback
@@ -141,13 +149,13 @@ Partial Public Class Form1
                             Throw New ArgumentException("Invalid flag name.")
                         End If
                         My.Computer.Network.DownloadFile(domain & "/logo/flags/" & svar.flag + ".png", flagPath)
-                        ServersSelect.ImageList1.Images.Add(Image.FromFile(flagPath))
-                        ServersSelect.ImageList2.Images.Add(Image.FromFile(flagPath))
+                        ServersSelect.ImageList1.Images.Add(ImageFromFile(flagPath))
+                        ServersSelect.ImageList2.Images.Add(ImageFromFile(flagPath))
                     Catch ex As Exception
                         ' unknown1.png must exist in flags; if it does not, this exception escapes
                         ' Form1_Load.
-                        ServersSelect.ImageList1.Images.Add(Image.FromFile(Application.StartupPath + "\flags\unknown1.png"))
-                        ServersSelect.ImageList2.Images.Add(Image.FromFile(Application.StartupPath + "\flags\unknown1.png"))
+                        ServersSelect.ImageList1.Images.Add(ImageFromFile(Application.StartupPath + "\flags\unknown1.png"))
+                        ServersSelect.ImageList2.Images.Add(ImageFromFile(Application.StartupPath + "\flags\unknown1.png"))
                     End Try
                 End If
                 serverIndex.Add(svar.id)
@@ -187,16 +195,16 @@ Partial Public Class Form1
 
                 Dim iconPath As String = LocalPathIn(Application.StartupPath + "\logo", game.icon)
                 If iconPath IsNot Nothing AndAlso IO.File.Exists(iconPath) Then
-                    ImageList1.Images.Add(Image.FromFile(iconPath))
+                    ImageList1.Images.Add(ImageFromFile(iconPath))
                 Else
                     Try
                         If iconPath Is Nothing Then
                             Throw New ArgumentException("Invalid icon name.")
                         End If
                         My.Computer.Network.DownloadFile(domain & "/logo/icon/" & game.icon, iconPath)
-                        ImageList1.Images.Add(Image.FromFile(iconPath))
+                        ImageList1.Images.Add(ImageFromFile(iconPath))
                     Catch ex As Exception
-                        ImageList1.Images.Add(Image.FromFile(Application.StartupPath + "\logo\default.png"))
+                        ImageList1.Images.Add(ImageFromFile(Application.StartupPath + "\logo\default.png"))
                     End Try
                 End If
 
@@ -260,11 +268,12 @@ Partial Public Class Form1
                 BeginInvoke(New myDelegate3(AddressOf myMethod3), "Loading...")
         End Select
     End Sub
+    Delegate Sub myDelegate3(s3 As String)
     Sub myMethod3(s3 As String)
         Label8.Text = s3
     End Sub
 
-    Private Sub Button4_Click(sender As Object, e As EventArgs)
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         ' While tab index 4 or 5 is shown, the navigation buttons do nothing.
         If (TabControl2.SelectedIndex = 5) Or (TabControl2.SelectedIndex = 4) Then
             Exit Sub
@@ -272,19 +281,19 @@ Partial Public Class Form1
         TabControl2.SelectedTab = Tab4
     End Sub
 
-    Private Sub Label1_Click(sender As Object, e As EventArgs)
+    Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click
         Me.Hide()
         Me.WindowState = FormWindowState.Minimized
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         If (TabControl2.SelectedIndex = 5) Or (TabControl2.SelectedIndex = 4) Then
             Exit Sub
         End If
         TabControl2.SelectedTab = Tab1
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ' The Tab2 button also does nothing while Button5 reads "Disconnect".
         If (TabControl2.SelectedIndex = 5) Or (TabControl2.SelectedIndex = 4) Or (Button5.Text = "Disconnect") Then
             Exit Sub
@@ -292,11 +301,11 @@ Partial Public Class Form1
         TabControl2.SelectedTab = Tab2
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs)
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
 
     End Sub
 
-    Private Sub tbSearch_TextChanged(sender As Object, e As EventArgs)
+    Private Sub tbSearch_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
         ListView2.BeginUpdate()
 
         If TextBox1.Text.Trim().Length = 0 Then
@@ -334,7 +343,7 @@ Partial Public Class Form1
         ListView2.EndUpdate()
     End Sub
 
-    Private Sub ListView2_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ListView2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListView2.SelectedIndexChanged
         ' Padding is cleared first so the width used for centering is measured without the
         ' previous left padding.
         Label2.Padding = New Padding(0, 0, 0, 0)
@@ -395,7 +404,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
 
         ServersSelect.Show()
     End Sub
@@ -461,6 +470,145 @@ Partial Public Class Form1
         End Try
     End Sub
 
+    ' --------------------------------
+    ' Pings and config
+    ' --------------------------------
+    ''' <summary>
+    ''' True when a TCP connection to host:port succeeds within timeout seconds.
+    ''' </summary>
+    Function checkIPExist(host As String, port As Integer, timeout As Integer) As Boolean
+        Try
+            Using client As New Net.Sockets.TcpClient()
+                Return client.ConnectAsync(host, port).Wait(timeout * 1000) AndAlso client.Connected
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    Sub PingServer1()
+        PingServers(1)
+    End Sub
+    Sub PingServer2()
+        PingServers(2)
+    End Sub
+    Sub PingServer3()
+        PingServers(3)
+    End Sub
+    Sub PingServer4()
+        PingServers(4)
+    End Sub
+    Sub PingServer5()
+        PingServers(5)
+    End Sub
+    Sub PingServer6()
+        PingServers(6)
+    End Sub
+    Sub PingServer7()
+        PingServers(7)
+    End Sub
+    Sub PingServer8()
+        PingServers(8)
+    End Sub
+    Sub PingServer9()
+        PingServers(9)
+    End Sub
+    Sub PingServer10()
+        PingServers(10)
+    End Sub
+
+    ''' <summary>
+    ''' Thread N of ten pings the servers at the positions i with i Mod 10 = N - 1. Each ping goes to
+    ''' autoPing with its server id in autoId, -1 for a server that can't be pinged.
+    ''' </summary>
+    Private Sub PingServers(n As Integer)
+        For i As Integer = n - 1 To serverIP.Count - 1 Step 10
+            Dim ping As Object
+            Try
+                ping = ServersSelect.PingServer(serverIP(i))
+            Catch ex As Exception
+                ping = -1
+            End Try
+            SyncLock autoPing
+                autoId.Add(id(i))
+                autoPing.Add(ping)
+            End SyncLock
+        Next
+        SyncLock threadingFinish
+            threadingFinish.Add(n)
+        End SyncLock
+        LoadingText()
+    End Sub
+
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        If threadingFinish.Count < 10 Then
+            Exit Sub
+        End If
+        Timer1.Stop()
+        TabControl2.SelectedTab = Tab1
+    End Sub
+
+    ''' <summary>
+    ''' Times a TCP connect to the game (a PingData) and shows it in Label3, "--" when it fails.
+    ''' </summary>
+    Private Sub p(data As PingData)
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Dim text As String = "--"
+        If checkIPExist(data.ip, data.port, 5) Then
+            directPingToGame = watch.ElapsedMilliseconds
+            text = directPingToGame & " ms"
+        End If
+        Try
+            BeginInvoke(New MethodInvoker(Sub() Label3.Text = text))
+        Catch ex As InvalidOperationException
+            ' The window closed while the game was pinged.
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Asks the ping server for the ping from the chain's last server to the game, shown in Label4.
+    ''' </summary>
+    Public Sub PingGameToServer()
+        If Label2.Text = "" Or LastServers.Count = 0 Then
+            Label4.Text = ""
+            Exit Sub
+        End If
+        LastipServer = serverIP(id.IndexOf(LastServers(LastServers.Count - 1)))
+        Dim ms As String = ServersSelect.POST(pingserverhttp & "/pinggame.php", "POST", "ip=" & LastIpGame & "&port=" & LastPortGame & "&server=" & LastipServer)
+        Label4.Text = If(ms = "-1", "--", ms & " ms")
+    End Sub
+
+    ''' <summary>
+    ''' Orders the chain, ListView1's items and LastServers alike, by sortIndex; ties keep their order.
+    ''' </summary>
+    Public Sub sortServer()
+        Dim order = Enumerable.Range(0, LastServers.Count).OrderBy(Function(k) sortIndex(id.IndexOf(LastServers(k)))).ToList()
+        Dim items = order.Select(Function(k) ListView1.Items(k)).ToArray()
+        Dim servers = order.Select(Function(k) LastServers(k)).ToArray()
+        ListView1.Items.Clear()
+        ListView1.Items.AddRange(items)
+        LastServers.Clear()
+        LastServers.AddRange(servers)
+    End Sub
+
+    Private Shared ReadOnly configLock As New Object
+
+    Public Sub SaveConfig()
+        Dim config As New configUser With {
+            .LastServer = LastServers.Cast(Of Integer).ToList(),
+            .LastGame = LastGame,
+            .UserLogin = UserLogin,
+            .UserPassword = UserPassword,
+            .Tdi = Tdi,
+            .Wstart = Wstart,
+            .CheckUpdate = CheckUpdate,
+            .ipv6 = ipv6,
+            .gDNS = gDNS,
+            .InterfaceName = InterfaceName}
+        SyncLock configLock
+            IO.File.WriteAllText(Application.StartupPath + "\data" + "\config.data", Newtonsoft.Json.JsonConvert.SerializeObject(config))
+        End SyncLock
+    End Sub
 
 End Class
 End Namespace

@@ -42,6 +42,24 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://service.example")>  _
+        Public ReadOnly Property domain() As String
+            Get
+                Return CType(Me("domain"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://pingserver.service.example")>  _
+        Public ReadOnly Property pingserverhttp() As String
+            Get
+                Return CType(Me("pingserverhttp"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

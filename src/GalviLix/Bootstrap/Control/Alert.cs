@@ -1,9 +1,5 @@
 namespace GalviLix.Bootstrap.Control
 {
-    using Bootstrap.Attributes.Positions;
-    using Bootstrap.Helpers;
-    using Bootstrap.Renderers;
-    using Bootstrap.Themes;
     using System.ComponentModel;
     using System.ComponentModel.Design;
     using System.Runtime.CompilerServices;
