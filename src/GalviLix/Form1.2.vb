@@ -420,7 +420,7 @@ Partial Public Class Form1
             ' Server names are joined with "-->" in ListView1 order.
             st = st + "-->" + item.SubItems(0).Text
         Next
-        aa = st.Trim("-->")
+        aa = Mid(st, 4)
         ' The newest profile goes to the top. A game no longer in listgame1 gets image index -1.
         ListView3.Items.Insert(0, Label2.Text, listgame1.IndexOf(Label2.Text)).SubItems.AddRange({aa})
         For Each item As ListViewItem In ListView3.Items
@@ -545,6 +545,8 @@ Partial Public Class Form1
             Exit Sub
         End If
         Timer1.Stop()
+        LoadConfig()
+        LastConnectedProfileLoad()
         TabControl2.SelectedTab = Tab1
     End Sub
 
@@ -608,6 +610,109 @@ Partial Public Class Form1
         SyncLock configLock
             IO.File.WriteAllText(Application.StartupPath + "\data" + "\config.data", Newtonsoft.Json.JsonConvert.SerializeObject(config))
         End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' Restores what SaveConfig wrote, once the lists have loaded. A file that can't be read leaves
+    ''' the defaults.
+    ''' </summary>
+    Private Sub LoadConfig()
+        Try
+            Dim config = Newtonsoft.Json.JsonConvert.DeserializeObject(Of configUser)(IO.File.ReadAllText(Application.StartupPath + "\data" + "\config.data"))
+            UserLogin = config.UserLogin
+            UserPassword = config.UserPassword
+            Tdi = config.Tdi
+            Wstart = config.Wstart
+            CheckUpdate = config.CheckUpdate
+            ipv6 = config.ipv6
+            gDNS = config.gDNS
+            InterfaceName = config.InterfaceName
+            SetChain(config.LastServer.Select(Function(server) id.IndexOf(server)))
+            MetroSetSwitch1.Switched = config.Tdi = 1
+            MetroSetSwitch2.Switched = config.Wstart = 1
+            MetroSetSwitch3.Switched = config.CheckUpdate = 1
+            MetroSetSwitch4.Switched = config.ipv6 = 1
+            MetroSetSwitch5.Switched = config.gDNS = 1
+            MetroSetComboBox1.SelectedItem = config.InterfaceName
+            For Each game As ListViewItem In ListView2.Items
+                If gameIndex(listgame1.IndexOf(game.Text)) = config.LastGame Then game.Selected = True
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Makes the servers at these positions the chain, as a left click in the picker does; a
+    ''' position of -1 (a server no longer listed) is skipped.
+    ''' </summary>
+    Private Sub SetChain(servers As IEnumerable(Of Integer))
+        ImageList2.Images.Clear()
+        ListView1.Items.Clear()
+        LastServers.Clear()
+        For Each i As Integer In servers.Where(Function(server) server >= 0)
+            ImageList2.Images.Add(ServersSelect.ImageList2.Images(i))
+            ListView1.Items.Add(serverName(i), ImageList2.Images.Count - 1)
+            LastServers.Add(id(i))
+        Next
+        SaveConfig()
+        PingGameToServer()
+    End Sub
+
+    ''' <summary>
+    ''' Choosing a recent profile chooses its game and makes its servers the chain.
+    ''' </summary>
+    Private Sub ListView3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListView3.SelectedIndexChanged
+        For Each profile As ListViewItem In ListView3.SelectedItems
+            SetChain(Split(profile.SubItems(1).Text, "-->").Select(Function(name) serverName.IndexOf(name)))
+            For Each game As ListViewItem In ListView2.Items
+                If game.Text = profile.Text Then game.Selected = True
+            Next
+            TabControl2.SelectedTab = Tab1
+        Next
+    End Sub
+
+    ' --------------------------------
+    ' Connect and disconnect
+    ' --------------------------------
+    ''' <summary>
+    ''' Hands the chosen game and chain to the redirector, or stops it when connected.
+    ''' </summary>
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        If Button5.Text = "Disconnect" Then
+            SrApi.SRStop()
+            Button5.Text = "Connect"
+            Exit Sub
+        End If
+        If Label2.Text = "" Or LastServers.Count = 0 Then
+            Exit Sub
+        End If
+        Dim g As Integer = listgame1.IndexOf(Label2.Text)
+        Dim chain As New List(Of String)
+        For Each server In LastServers
+            chain.Add(serverIP(id.IndexOf(server)) & ":" & serverPort(id.IndexOf(server)))
+        Next
+        Dim gameProcesses() As String = Split(processes(g), ",")
+        SrApi.Initialize(driverName, chain(0), UserLogin, UserPassword, gameProcesses(0))
+        For Each process As String In gameProcesses.Skip(1)
+            SrApi.PushMonitorProcess(process)
+        Next
+        For Each ip As String In Split(skipIP(g), ",").Where(Function(item) item <> "")
+            SrApi.SkipIP(ip)
+        Next
+        For Each port As String In Split(skipPort(g), ",").Where(Function(item) item <> "")
+            SrApi.SkipPort(port)
+        Next
+        If proxyPort(g) <> "" Then SrApi.ProxyPort(proxyPort(g))
+        If proxyIP(g) <> "" Then SrApi.ProxyIP(proxyIP(g))
+        If proxyDomain(g) <> "" Then SrApi.ProxyDomain(proxyDomain(g))
+        If ipv6 = 1 Then SrApi.EnableIPV6()
+        SrApi.ResetProxyChain()
+        For Each proxy As String In chain.Skip(1)
+            SrApi.AddAProxy(proxy, UserLogin, UserPassword)
+        Next
+        SrApi.SRStart()
+        Button5.Text = "Disconnect"
+        LastConnectedProfileSafe()
     End Sub
 
 End Class
