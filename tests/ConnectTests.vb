@@ -26,10 +26,10 @@ Public Class ConnectTests
     <Fact>
     Sub ConnectHandsGameAndChainToTheRedirectorThenDisconnects()
         Dim form = Connected()
-        Assert.Equal({"Initialize(networx, 127.0.0.3:1081, (null), (null), raiders.exe)",
+        Assert.Equal({"Initialize(networx, 127.0.0.3:1081, player, secret, raiders.exe)",
                       "PushMonitorProcess(raiders_launcher.exe)",
                       "SkipIP(127.0.0.10)", "SkipIP(127.0.0.11)", "SkipPort(80)", "SkipPort(443)",
-                      "ResetProxyChain()", "AddAProxy(127.0.0.2:1080, (null), (null))", "SRStart()"}, Calls())
+                      "ResetProxyChain()", "AddAProxy(127.0.0.2:1080, player, secret)", "SRStart()"}, Calls())
         Run(form, Sub() Assert.Equal("Disconnect", form.Button5.Text))
         Connect(form)
         Assert.Equal({"SRStop()"}, Calls())

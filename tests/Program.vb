@@ -12,7 +12,7 @@ Module Program
     Public ReadOnly Folder As String = Application.StartupPath & "/"
     Public ReadOnly Service As Net.HttpListener = WebService.Start(8480, IO.Path.Combine(Folder, "www"))
 
-    Function Start(Optional keepData As Boolean = False) As Form1
+    Function Start(Optional keepData As Boolean = False, Optional signIn As Boolean = True) As Form1
         ' A failed test leaves its program open.
         For Each open In Application.OpenForms.OfType(Of Form1).ToList()
             Close(open)
@@ -32,6 +32,15 @@ Module Program
         Until(Function() Application.OpenForms.OfType(Of Form1).Any(Function(f) f.IsHandleCreated))
         Dim form As Form1 = Application.OpenForms.OfType(Of Form1).First()
         Until(Function() Run(form, Function() form.threadingFinish.Count = 10 AndAlso Not form.Timer1.Enabled))
+        If signIn Then
+            Run(form, Sub()
+                          If form.TabControl2.SelectedTab Is form.TabSingIn Then
+                              form.TextBox2.Text = "player"
+                              form.TextBox3.Text = "secret"
+                              Raise(form.Button7, "OnClick", EventArgs.Empty)
+                          End If
+                      End Sub)
+        End If
         Return form
     End Function
 

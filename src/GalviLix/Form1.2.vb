@@ -547,7 +547,7 @@ Partial Public Class Form1
         Timer1.Stop()
         LoadConfig()
         LastConnectedProfileLoad()
-        TabControl2.SelectedTab = Tab1
+        TabControl2.SelectedTab = If(String.IsNullOrEmpty(UserLogin), TabSingIn, Tab1)
     End Sub
 
     ''' <summary>
@@ -713,6 +713,54 @@ Partial Public Class Form1
         SrApi.SRStart()
         Button5.Text = "Disconnect"
         LastConnectedProfileSafe()
+    End Sub
+
+    ' --------------------------------
+    ' Sign-in, settings, tray
+    ' --------------------------------
+    ''' <summary>
+    ''' Keeps the login and password that the redirector hands to the proxies.
+    ''' </summary>
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
+        UserLogin = TextBox2.Text
+        UserPassword = TextBox3.Text
+        SaveConfig()
+        TabControl2.SelectedTab = Tab1
+    End Sub
+
+    Private Sub MetroSetSwitch_SwitchedChanged(sender As Object) Handles MetroSetSwitch1.SwitchedChanged, MetroSetSwitch2.SwitchedChanged, MetroSetSwitch3.SwitchedChanged, MetroSetSwitch4.SwitchedChanged, MetroSetSwitch5.SwitchedChanged
+        Tdi = If(MetroSetSwitch1.Switched, 1, 0)
+        Wstart = If(MetroSetSwitch2.Switched, 1, 0)
+        CheckUpdate = If(MetroSetSwitch3.Switched, 1, 0)
+        ipv6 = If(MetroSetSwitch4.Switched, 1, 0)
+        gDNS = If(MetroSetSwitch5.Switched, 1, 0)
+        SaveConfig()
+    End Sub
+
+    Private Sub MetroSetComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles MetroSetComboBox1.SelectedIndexChanged
+        InterfaceName = MetroSetComboBox1.SelectedItem
+        SaveConfig()
+    End Sub
+
+    Private Sub ShowToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ShowToolStripMenuItem.Click
+        Me.Show()
+        Me.WindowState = FormWindowState.Normal
+    End Sub
+
+    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
+        If Button5.Text = "Disconnect" Then
+            SrApi.SRStop()
+        End If
+        Application.Exit()
+    End Sub
+
+    ''' <summary>
+    ''' Measures the game's pings again, as choosing the game does.
+    ''' </summary>
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+        Dim data As New PingData With {.ip = LastIpGame, .port = LastPortGame}
+        Call New Thread(AddressOf p).Start(data)
+        PingGameToServer()
     End Sub
 
 End Class
