@@ -1,24 +1,16 @@
 Imports GalviLix
 
 Public Class ConnectTests
-    ReadOnly log As String = IO.Path.Combine(Folder, "redirector.log")
-
-    Function Calls() As String()
-        Return If(IO.File.Exists(log), IO.File.ReadAllLines(log), {})
-    End Function
-
     Sub Connect(form As Form1)
-        IO.File.Delete(log)
-        Environment.SetEnvironmentVariable("SOCKSREDIRECTOR_LOG", log)
+        Record()
         Run(form, Sub() Raise(form.Button5, "OnClick", EventArgs.Empty))
     End Sub
 
-    Function Connected(Optional ipv6 As Boolean = False) As Form1
+    Function Connected() As Form1
         Dim form = Start()
         Choose(form, "Star Raiders")
         Pick(form, MouseButtons.Left, "Frankfurt")
         Pick(form, MouseButtons.Right, "Amsterdam")
-        If ipv6 Then Run(form, Sub() form.ipv6 = 1)
         Connect(form)
         Return form
     End Function

@@ -85,6 +85,18 @@ Module Program
                   End Sub)
     End Sub
 
+    ReadOnly RedirectorLog As String = IO.Path.Combine(Folder, "redirector.log")
+
+    ''' <summary>From now on the redirector stand-in records the SrApi calls afresh, for Calls.</summary>
+    Sub Record()
+        IO.File.Delete(RedirectorLog)
+        Environment.SetEnvironmentVariable("SOCKSREDIRECTOR_LOG", RedirectorLog)
+    End Sub
+
+    Function Calls() As String()
+        Return If(IO.File.Exists(RedirectorLog), IO.File.ReadAllLines(RedirectorLog), {})
+    End Function
+
     Function Config() As configUser
         Return Newtonsoft.Json.JsonConvert.DeserializeObject(Of configUser)(IO.File.ReadAllText(Folder & "data/config.data"))
     End Function

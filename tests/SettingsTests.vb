@@ -54,13 +54,11 @@ Public Class SettingsTests
                       Assert.True(form.Visible)
                       Assert.Equal(FormWindowState.Normal, form.WindowState)
                   End Sub)
-        Dim log = IO.Path.Combine(Folder, "redirector.log")
-        IO.File.Delete(log)
-        Environment.SetEnvironmentVariable("SOCKSREDIRECTOR_LOG", log)
+        Record()
         Until(Function() Run(form, Function() form.Label3.Text <> ""))
         form.BeginInvoke(New MethodInvoker(Sub() form.ExitToolStripMenuItem.PerformClick()))
         Until(Function() form.IsDisposed OrElse Not form.IsHandleCreated)
-        Assert.Equal({"SRStop()"}, IO.File.ReadAllLines(log))
+        Assert.Equal({"SRStop()"}, Calls())
     End Sub
 
     <Fact>
