@@ -18,6 +18,9 @@ Module Program
             Close(open)
         Next
         If Not keepData AndAlso IO.Directory.Exists(Folder & "data") Then IO.Directory.Delete(Folder & "data", True)
+        ' Mono keeps the registry where MONO_REGISTRY_PATH says at its first use. A path under a
+        ' file can't be opened, as HKLM can't be opened for writing without administrator rights.
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Folder & "App.exe/registry")
         My.MySettings.Default("domain") = "http://127.0.0.1:8480"
         My.MySettings.Default("pingserverhttp") = "http://127.0.0.1:8480"
         Dim ui As New Thread(Sub()

@@ -1,3 +1,4 @@
+Imports System.Net.NetworkInformation
 Imports GalviLix
 
 Public Class SettingsTests
@@ -25,6 +26,9 @@ Public Class SettingsTests
     Sub SwitchAndInterfaceAreSavedAndRestored()
         Dim form = Start()
         Run(form, Sub()
+                      ' The registry refuses every adapter, yet each one that is up is listed.
+                      Dim up = NetworkInterface.GetAllNetworkInterfaces().Where(Function(n) n.OperationalStatus = OperationalStatus.Up AndAlso n.NetworkInterfaceType <> NetworkInterfaceType.Loopback)
+                      Assert.Equal(up.Select(Function(n) n.Name), form.MetroSetComboBox1.Items.Cast(Of String))
                       Raise(form.MetroSetSwitch4, "OnClick", EventArgs.Empty)
                       form.MetroSetComboBox1.Items.Add("test0")
                       form.MetroSetComboBox1.SelectedItem = "test0"

@@ -69,9 +69,13 @@ Partial Public Class Form1
 
                 Dim RegKeyName = "SYSTEM\CurrentControlSet\Services\Tcpip\Parameters\Interfaces\" + ni.Id
 
-                ' Opening for write under HKLM can throw. Any exception ends this loop, so later
-                ' adapters are neither listed nor tuned.
-                Dim RegKey As RegistryKey = Registry.LocalMachine.OpenSubKey(RegKeyName, True)
+                ' Opening for write under HKLM throws without administrator rights; that adapter is
+                ' then left untuned, and later adapters are still listed and tuned.
+                Dim RegKey As RegistryKey = Nothing
+                Try
+                    RegKey = Registry.LocalMachine.OpenSubKey(RegKeyName, True)
+                Catch ex As Exception
+                End Try
 
                 If RegKey IsNot Nothing Then
                     ' The value is set to 1 only when it is absent or 0, and any other existing
@@ -93,6 +97,7 @@ Partial Public Class Form1
 
         Dim newgraphicsObject As Graphics = Me.CreateGraphics()
         Dim dpiSetting As String = newgraphicsObject.DpiX
+        newgraphicsObject.Dispose()
 
         ' The offset is 0 at 96 DPI and 48 at 120 DPI.
         mKoef = CInt((dpiSetting - 96) * 2)

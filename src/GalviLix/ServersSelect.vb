@@ -165,17 +165,19 @@ Public Class ServersSelect
     End Function
     ''' <summary>
     ''' Returns -1 when the host does not answer, the same value the list shows as "Offline".
-    ''' Otherwise it sends a second ping and returns that round-trip time in milliseconds.
+    ''' Otherwise it sends a second ping and returns that round-trip time in milliseconds, or -1
+    ''' when that one fails.
     ''' </summary>
     Public Function PingServer(ip As String) As Object
-        Dim pingSender As New Net.NetworkInformation.Ping()
-        Dim reply As Net.NetworkInformation.PingReply
-        If My.Computer.Network.Ping(ip) Then
-            reply = pingSender.Send(ip)
-        Else
-            Return -1
-        End If
-        Return reply.RoundtripTime
+        Using pingSender As New Net.NetworkInformation.Ping()
+            Dim reply As Net.NetworkInformation.PingReply
+            If My.Computer.Network.Ping(ip) Then
+                reply = pingSender.Send(ip)
+            Else
+                Return -1
+            End If
+            Return If(reply.Status = Net.NetworkInformation.IPStatus.Success, reply.RoundtripTime, -1)
+        End Using
 
     End Function
 
@@ -191,7 +193,7 @@ Public Class ServersSelect
                     Form1.ImageList2.Images.Add(ImageList2.Images(Form1.serverName.IndexOf(CStr(item.SubItems(0).Text))))
 
 
-                    Form1.ListView1.Items.Add(CStr(item.SubItems(0).Text), 0)
+                    Form1.ListView1.Items.Add(CStr(item.SubItems(0).Text), Form1.ImageList2.Images.Count - 1)
                     Form1.LastServers.Add(Form1.id(Form1.serverName.IndexOf(CStr(item.SubItems(0).Text))))
                 End If
             Next
