@@ -475,9 +475,6 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    ' --------------------------------
-    ' Pings and config
-    ' --------------------------------
     ''' <summary>
     ''' True when a TCP connection to host:port succeeds within timeout seconds.
     ''' </summary>
@@ -676,9 +673,6 @@ Partial Public Class Form1
         Next
     End Sub
 
-    ' --------------------------------
-    ' Connect and disconnect
-    ' --------------------------------
     ''' <summary>
     ''' Hands the chosen game and chain to the redirector, or stops it when connected.
     ''' </summary>
@@ -720,9 +714,6 @@ Partial Public Class Form1
         LastConnectedProfileSafe()
     End Sub
 
-    ' --------------------------------
-    ' Sign-in, settings, tray
-    ' --------------------------------
     ''' <summary>
     ''' Keeps the login and password that the redirector hands to the proxies.
     ''' </summary>
