@@ -42,10 +42,10 @@ Partial Public Class Form1
     End Function
 
     Private Sub Panel1_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseDown
-        ' Releasing capture and sending WM_NCLBUTTONDOWN with HTCAPTION (2) lets the user drag the
+        ' Releasing capture and sending WM_NCLBUTTONDOWN with HTCAPTION lets the user drag the
         ' form by this panel.
         ReleaseCapture()
-        SendMessage(Handle, WM_NCLBUTTONDOWN, 2, 0)
+        SendMessage(Handle, WM_NCLBUTTONDOWN, HTCAPTION, 0)
     End Sub
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
