@@ -420,14 +420,12 @@ Partial Public Class Form1
     Private Sub LastConnectedProfileSafe()
         Dim jsList As New ArrayList
         Dim st As String = ""
-        Dim aa As String
         For Each item As ListViewItem In ListView1.Items
             ' Server names are joined with "-->" in ListView1 order.
             st = st + "-->" + item.SubItems(0).Text
         Next
-        aa = Mid(st, 4)
         ' The newest profile goes to the top. A game no longer in listgame1 gets image index -1.
-        ListView3.Items.Insert(0, Label2.Text, listgame1.IndexOf(Label2.Text)).SubItems.AddRange({aa})
+        ListView3.Items.Insert(0, Label2.Text, listgame1.IndexOf(Label2.Text)).SubItems.AddRange({Mid(st, 4)})
         For Each item As ListViewItem In ListView3.Items
             ' At most 16 entries (indexes 0 to 15) are kept and saved. Each call inserts one
             ' entry, so removing the single entry at index 16 is enough.

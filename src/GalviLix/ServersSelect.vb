@@ -114,12 +114,10 @@ Public Class ServersSelect
         Try
             Dim _byte() As Byte
             Dim _stream As Stream
-            Dim _data As String
             Dim _reader As StreamReader
             Dim _request As WebRequest = WebRequest.Create(url)
             _request.Method = method
-            _data = data
-            _byte = System.Text.Encoding.UTF8.GetBytes(_data)
+            _byte = System.Text.Encoding.UTF8.GetBytes(data)
             _request.ContentType = "application/x-www-form-urlencoded"
             _request.ContentLength = _byte.Length
             _stream = _request.GetRequestStream()
@@ -190,11 +188,11 @@ Public Class ServersSelect
             Form1.LastServers.Clear()
             For Each item As ListViewItem In ListView1.SelectedItems
                 If item.Selected Then
-                    Form1.ImageList2.Images.Add(ImageList2.Images(Form1.serverName.IndexOf(CStr(item.SubItems(0).Text))))
+                    Form1.ImageList2.Images.Add(ImageList2.Images(Form1.serverName.IndexOf(item.SubItems(0).Text)))
 
 
-                    Form1.ListView1.Items.Add(CStr(item.SubItems(0).Text), Form1.ImageList2.Images.Count - 1)
-                    Form1.LastServers.Add(Form1.id(Form1.serverName.IndexOf(CStr(item.SubItems(0).Text))))
+                    Form1.ListView1.Items.Add(item.SubItems(0).Text, Form1.ImageList2.Images.Count - 1)
+                    Form1.LastServers.Add(Form1.id(Form1.serverName.IndexOf(item.SubItems(0).Text)))
                 End If
             Next
             Form1.SaveConfig()
@@ -210,18 +208,18 @@ Public Class ServersSelect
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             For Each item As ListViewItem In ListView1.SelectedItems
                 If item.Selected Then
-                    Form1.ImageList2.Images.Add(ImageList2.Images(Form1.serverName.IndexOf(CStr(item.SubItems(0).Text))))
+                    Form1.ImageList2.Images.Add(ImageList2.Images(Form1.serverName.IndexOf(item.SubItems(0).Text)))
 
                     If (Form1.ImageList2.Images.Count = 1) Then
-                        Form1.ListView1.Items.Add(CStr(item.SubItems(0).Text), 0)
+                        Form1.ListView1.Items.Add(item.SubItems(0).Text, 0)
                     Else
                         ' The new item uses the image that was just appended, at index Count - 1.
-                        Form1.ListView1.Items.Add(CStr(item.SubItems(0).Text), Form1.ImageList2.Images.Count - 1)
+                        Form1.ListView1.Items.Add(item.SubItems(0).Text, Form1.ImageList2.Images.Count - 1)
                     End If
                     Console.WriteLine(Form1.ImageList2.Images.Count)
 
 
-                    Form1.LastServers.Add(Form1.id(Form1.serverName.IndexOf(CStr(item.SubItems(0).Text))))
+                    Form1.LastServers.Add(Form1.id(Form1.serverName.IndexOf(item.SubItems(0).Text)))
                 End If
             Next
             Console.WriteLine(Form1.ListView1.Width)
