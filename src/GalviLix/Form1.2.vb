@@ -129,20 +129,20 @@ Partial Public Class Form1
         ' Cleared before the ping threads start, so LoadingText counts from 0.
         threadingFinish.Clear()
 
-        sjson = New WebClient().DownloadString(domain & "/serverjson11.php")
-        svarses = Newtonsoft.Json.JsonConvert.DeserializeObject(Of ServersData())(sjson)
+        serverJson = New WebClient().DownloadString(domain & "/serverjson11.php")
+        serverList = Newtonsoft.Json.JsonConvert.DeserializeObject(Of ServersData())(serverJson)
         Dim ix = 0
 
 
-        For Each svar As ServersData In svarses
+        For Each server As ServersData In serverList
 
             ' Null entries in the JSON array are skipped and use no image index.
-            If Not svar Is Nothing Then
+            If Not server Is Nothing Then
 
                 ' Every non-null server adds exactly one image (cached, downloaded or
                 ' unknown1.png), so ix stays equal to that server's image index in both
                 ' ImageLists.
-                Dim flagPath As String = LocalPathIn(Application.StartupPath + "\flags", svar.flag + ".png")
+                Dim flagPath As String = LocalPathIn(Application.StartupPath + "\flags", server.flag + ".png")
                 If flagPath IsNot Nothing AndAlso IO.File.Exists(flagPath) Then
                     ServersSelect.ImageList1.Images.Add(ImageFromFile(flagPath))
                     ServersSelect.ImageList2.Images.Add(ImageFromFile(flagPath))
@@ -153,7 +153,7 @@ Partial Public Class Form1
                         If flagPath Is Nothing Then
                             Throw New ArgumentException("Invalid flag name.")
                         End If
-                        My.Computer.Network.DownloadFile(domain & "/logo/flags/" & svar.flag + ".png", flagPath)
+                        My.Computer.Network.DownloadFile(domain & "/logo/flags/" & server.flag + ".png", flagPath)
                         ServersSelect.ImageList1.Images.Add(ImageFromFile(flagPath))
                         ServersSelect.ImageList2.Images.Add(ImageFromFile(flagPath))
                     Catch ex As Exception
@@ -163,13 +163,13 @@ Partial Public Class Form1
                         ServersSelect.ImageList2.Images.Add(ImageFromFile(Application.StartupPath + "\flags\unknown1.png"))
                     End Try
                 End If
-                serverIndex.Add(svar.id)
-                serverName.Add(svar.serverName)
-                serverIP.Add(svar.serverIP)
-                serverPort.Add(svar.serverPort)
-                sortIndex.Add(svar.sortIndex)
-                id.Add(svar.id)
-                ServersSelect.listserver1.Add(svar.serverName)
+                serverIndex.Add(server.id)
+                serverName.Add(server.serverName)
+                serverIP.Add(server.serverIP)
+                serverPort.Add(server.serverPort)
+                sortIndex.Add(server.sortIndex)
+                id.Add(server.id)
+                ServersSelect.listserver1.Add(server.serverName)
                 ServersSelect.listimgserver1.Add(ix)
 
                 ix += 1
@@ -266,16 +266,16 @@ Partial Public Class Form1
             Case 0, 1, 2, 3
                 ' BeginInvoke posts the update to the UI thread, so this may be called from a
                 ' worker thread.
-                BeginInvoke(New myDelegate3(AddressOf myMethod3), "Loading.")
+                BeginInvoke(New ShowLoadingTextDelegate(AddressOf ShowLoadingText), "Loading.")
             Case 4, 5, 6
-                BeginInvoke(New myDelegate3(AddressOf myMethod3), "Loading..")
+                BeginInvoke(New ShowLoadingTextDelegate(AddressOf ShowLoadingText), "Loading..")
             Case 7, 8, 9, 10
-                BeginInvoke(New myDelegate3(AddressOf myMethod3), "Loading...")
+                BeginInvoke(New ShowLoadingTextDelegate(AddressOf ShowLoadingText), "Loading...")
         End Select
     End Sub
-    Delegate Sub myDelegate3(s3 As String)
-    Sub myMethod3(s3 As String)
-        Label8.Text = s3
+    Delegate Sub ShowLoadingTextDelegate(text As String)
+    Sub ShowLoadingText(text As String)
+        Label8.Text = text
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
@@ -380,7 +380,7 @@ Partial Public Class Form1
                 ' give a padding of 100.
                 Dim lPos As Integer = (Panel3.Size().Width() - Label2.Size().Width()) / 2
                 Label2.Padding = New Padding(lPos, 0, 0, 0)
-                Dim ThrdServerPing As Thread = New Thread(AddressOf p)
+                Dim ThrdServerPing As Thread = New Thread(AddressOf PingGame)
 
 
                 Dim data As PingData
@@ -419,13 +419,13 @@ Partial Public Class Form1
     ' --------------------------------
     Private Sub LastConnectedProfileSafe()
         Dim jsList As New ArrayList
-        Dim st As String = ""
+        Dim chain As String = ""
         For Each item As ListViewItem In ListView1.Items
             ' Server names are joined with "-->" in ListView1 order.
-            st = st + "-->" + item.SubItems(0).Text
+            chain = chain + "-->" + item.SubItems(0).Text
         Next
         ' The newest profile goes to the top. A game no longer in listgame1 gets image index -1.
-        ListView3.Items.Insert(0, Label2.Text, listgame1.IndexOf(Label2.Text)).SubItems.AddRange({Mid(st, 4)})
+        ListView3.Items.Insert(0, Label2.Text, listgame1.IndexOf(Label2.Text)).SubItems.AddRange({Mid(chain, 4)})
         For Each item As ListViewItem In ListView3.Items
             ' At most 16 entries (indexes 0 to 15) are kept and saved. Each call inserts one
             ' entry, so removing the single entry at index 16 is enough.
@@ -455,9 +455,9 @@ Partial Public Class Form1
         Try
             Dim text As String
             text = IO.File.ReadAllText(Application.StartupPath + "\data" + "\LastProfile.data")
-            Dim go = Newtonsoft.Json.JsonConvert.DeserializeObject(Of LastProfileData)(text)
+            Dim profileData = Newtonsoft.Json.JsonConvert.DeserializeObject(Of LastProfileData)(text)
             ' A game missing from the current list gets image index -1.
-            For Each item As LastConnectedProfile In go.LastConnectedProfile
+            For Each item As LastConnectedProfile In profileData.LastConnectedProfile
                 ListView3.Items.Add(item.Game, listgame1.IndexOf(item.Game)).SubItems.AddRange({item.Servers})
 
             Next
@@ -553,7 +553,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Times a TCP connect to the game (a PingData) and shows it in Label3, "--" when it fails.
     ''' </summary>
-    Private Sub p(data As PingData)
+    Private Sub PingGame(data As PingData)
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Dim text As String = "--"
         If checkIPExist(data.ip, data.port, 5) Then
@@ -753,7 +753,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         Dim data As New PingData With {.ip = LastIpGame, .port = LastPortGame}
-        Call New Thread(AddressOf p).Start(data)
+        Call New Thread(AddressOf PingGame).Start(data)
         PingGameToServer()
     End Sub
 

@@ -161,12 +161,12 @@ Partial Public Class Form1
     Public flag As New ArrayList()
     Public sortIndex as New ArrayList()
     Public id as New ArrayList()
-    Public sjson As String
+    Public serverJson As String
     ''' <summary>
     ''' An array declared without bounds stays Nothing until it is assigned, so it must be checked
     ''' before it is indexed.
     ''' </summary>
-    Public svarses() As Object
+    Public serverList() As Object
     Public autoId As New ArrayList()
     Public autoPing As New ArrayList()
     Public LastServers As New ArrayList()
