@@ -59,7 +59,7 @@ Public Class HomeTests
                       form.Button5.Text = "Disconnect"
                       Raise(form.Button2, "OnClick", EventArgs.Empty)
                       Assert.Same(form.Tab1, form.TabControl2.SelectedTab)
-                      For Each blocked In {form.TabLoading, form.TabSingIn}
+                      For Each blocked In {form.TabLoading, form.TabSignIn}
                           form.TabControl2.SelectedTab = blocked
                           For Each button As Button In {form.Button1, form.Button2, form.Button4}
                               Raise(button, "OnClick", EventArgs.Empty)

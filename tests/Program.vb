@@ -37,7 +37,7 @@ Module Program
         Until(Function() Run(form, Function() form.threadingFinish.Count = 10 AndAlso Not form.Timer1.Enabled))
         If signIn Then
             Run(form, Sub()
-                          If form.TabControl2.SelectedTab Is form.TabSingIn Then
+                          If form.TabControl2.SelectedTab Is form.TabSignIn Then
                               form.TextBox2.Text = "player"
                               form.TextBox3.Text = "secret"
                               Raise(form.Button7, "OnClick", EventArgs.Empty)

@@ -6,7 +6,7 @@ Public Class SettingsTests
     Sub SignInKeepsTheCredentialsAndLeadsHome()
         Dim form = Start(signIn:=False)
         Run(form, Sub()
-                      Assert.Same(form.TabSingIn, form.TabControl2.SelectedTab)
+                      Assert.Same(form.TabSignIn, form.TabControl2.SelectedTab)
                       form.TextBox2.Text = "alice"
                       form.TextBox3.Text = "secret"
                       Raise(form.Button7, "OnClick", EventArgs.Empty)

@@ -417,7 +417,7 @@ Partial Public Class Form1
     ' --------------------------------
     ' Save and Load LastProfile
     ' --------------------------------
-    Private Sub LastConnectedProfileSafe()
+    Private Sub LastConnectedProfileSave()
         Dim jsList As New ArrayList
         Dim chain As String = ""
         For Each item As ListViewItem In ListView1.Items
@@ -547,7 +547,7 @@ Partial Public Class Form1
         Timer1.Stop()
         LoadConfig()
         LastConnectedProfileLoad()
-        TabControl2.SelectedTab = If(String.IsNullOrEmpty(UserLogin), TabSingIn, Tab1)
+        TabControl2.SelectedTab = If(String.IsNullOrEmpty(UserLogin), TabSignIn, Tab1)
     End Sub
 
     ''' <summary>
@@ -709,7 +709,7 @@ Partial Public Class Form1
         Next
         SrApi.SRStart()
         Button5.Text = "Disconnect"
-        LastConnectedProfileSafe()
+        LastConnectedProfileSave()
     End Sub
 
     ''' <summary>

@@ -59,7 +59,7 @@ Partial Public Class Form1
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents TabLoading As TabPage
     Friend WithEvents Label8 As Label
-    Friend WithEvents TabSingIn As TabPage
+    Friend WithEvents TabSignIn As TabPage
     Friend WithEvents LinkLabel3 As LinkLabel
     Friend WithEvents Label12 As Label
     Friend WithEvents Button7 As Bootstrap.Control.Button
@@ -277,7 +277,7 @@ Partial Public Class Form1
         Me.Label20 = New System.Windows.Forms.Label()
         Me.TabLoading = New System.Windows.Forms.TabPage()
         Me.Label8 = New System.Windows.Forms.Label()
-        Me.TabSingIn = New System.Windows.Forms.TabPage()
+        Me.TabSignIn = New System.Windows.Forms.TabPage()
         Me.Label10 = New System.Windows.Forms.Label()
         Me.TextBox2 = New System.Windows.Forms.TextBox()
         Me.Label11 = New System.Windows.Forms.Label()
@@ -354,7 +354,7 @@ Partial Public Class Form1
         Me.TabControl2.Controls.Add(Me.Tab3)
         Me.TabControl2.Controls.Add(Me.Tab4)
         Me.TabControl2.Controls.Add(Me.TabLoading)
-        Me.TabControl2.Controls.Add(Me.TabSingIn)
+        Me.TabControl2.Controls.Add(Me.TabSignIn)
         Me.TabControl2.Location = New System.Drawing.Point(-4, 66)
         Me.TabControl2.Size = New System.Drawing.Size(808, 498)
         '
@@ -648,15 +648,15 @@ Partial Public Class Form1
         Me.Label8.Location = New System.Drawing.Point(360, 200)
         Me.Label8.Text = "Loading."
         '
-        'TabSingIn
+        'TabSignIn
         '
-        Me.TabSingIn.Controls.Add(Me.Label10)
-        Me.TabSingIn.Controls.Add(Me.TextBox2)
-        Me.TabSingIn.Controls.Add(Me.Label11)
-        Me.TabSingIn.Controls.Add(Me.TextBox3)
-        Me.TabSingIn.Controls.Add(Me.Button7)
-        Me.TabSingIn.BackColor = System.Drawing.Color.FromArgb(CType(CType(30, Byte), Integer), CType(CType(58, Byte), Integer), CType(CType(92, Byte), Integer))
-        Me.TabSingIn.Text = "Sign in"
+        Me.TabSignIn.Controls.Add(Me.Label10)
+        Me.TabSignIn.Controls.Add(Me.TextBox2)
+        Me.TabSignIn.Controls.Add(Me.Label11)
+        Me.TabSignIn.Controls.Add(Me.TextBox3)
+        Me.TabSignIn.Controls.Add(Me.Button7)
+        Me.TabSignIn.BackColor = System.Drawing.Color.FromArgb(CType(CType(30, Byte), Integer), CType(CType(58, Byte), Integer), CType(CType(92, Byte), Integer))
+        Me.TabSignIn.Text = "Sign in"
         '
         'Label10
         '
